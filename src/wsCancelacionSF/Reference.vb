@@ -78,6 +78,53 @@ Namespace wsCancelacionSF
         End Property
     End Class
 
+    ''' <summary>
+    ''' Answer to a cancellation request that is queued, not yet done: it carries no
+    ''' acknowledgement, only the status of the request and its message.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.8.4084.0"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://response.cancelacion.commons.timbrado.solucionfactible.com/xsd")>  _
+    Public Class CancelacionAsincronoResponse
+
+        Private mensajeField As String
+
+        Private statusField As Integer
+
+        Private statusFieldSpecified As Boolean
+
+        <System.Xml.Serialization.XmlElementAttribute(IsNullable:=true)>  _
+        Public Property mensaje() As String
+            Get
+                Return Me.mensajeField
+            End Get
+            Set
+                Me.mensajeField = value
+            End Set
+        End Property
+
+        Public Property status() As Integer
+            Get
+                Return Me.statusField
+            End Get
+            Set
+                Me.statusField = value
+            End Set
+        End Property
+
+        <System.Xml.Serialization.XmlIgnoreAttribute()>  _
+        Public Property statusSpecified() As Boolean
+            Get
+                Return Me.statusFieldSpecified
+            End Get
+            Set
+                Me.statusFieldSpecified = value
+            End Set
+        End Property
+    End Class
+
 
     ''' <summary>
     ''' Arguments for the getStatusCancelacionAsincrona completion event. Error, Cancelled and
