@@ -43,5 +43,25 @@ Namespace My
                 Return CType(Me("AlmeVik_TestSolucionFactible_Timbrado"),String)
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8080/Cancelacion")>  _
+        Public ReadOnly Property AlmeVik_wsCancelacionSF_Cancelacion() As String
+            Get
+                Return CType(Me("AlmeVik_wsCancelacionSF_Cancelacion"),String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8080/Cancelacion")>  _
+        Public ReadOnly Property AlmeVik_SFCancelacion_Cancelacion() As String
+            Get
+                Return CType(Me("AlmeVik_SFCancelacion_Cancelacion"),String)
+            End Get
+        End Property
     End Class
 End Namespace
