@@ -17,6 +17,8 @@ Public Class TimbradoService
     Private Shared ReadOnly Xsi As XNamespace = "http://www.w3.org/2001/XMLSchema-instance"
     Private Shared ReadOnly TimbradoNs As XNamespace = "http://timbrado.ws.cfdi.solucionfactible.com"
     Private Shared ReadOnly TimbradoXsd As XNamespace = "http://timbrado.ws.cfdi.solucionfactible.com/xsd"
+    Private Shared ReadOnly CancelacionNs As XNamespace = "http://cancelacion.ws.cfdi.solucionfactible.com"
+    Private Shared ReadOnly CancelacionXsd As XNamespace = "http://response.cancelacion.commons.timbrado.solucionfactible.com/xsd"
     Private Shared ReadOnly Tfd As XNamespace = "http://www.sat.gob.mx/TimbreFiscalDigital"
     Private Const VersionTFD As String = "1.1"
 
@@ -35,11 +37,25 @@ Public Class TimbradoService
         Public Mensaje As String
     End Class
 
+    ''' <summary>A request that the service answers with an error status and mensaje.</summary>
+    Private Class Refusal
+        Inherits Exception
+
+        Public ReadOnly Status As Integer
+
+        Public Sub New(status As Integer, mensaje As String)
+            MyBase.New(mensaje)
+            Me.Status = status
+        End Sub
+    End Class
+
     Private ReadOnly listener As New HttpListener()
     Private ReadOnly usuario As String
     Private ReadOnly password As String
     Private ReadOnly certificadoSAT As String
     Private ReadOnly stamps As New Dictionary(Of String, Stamped)(StringComparer.OrdinalIgnoreCase)
+    ''' <summary>uuids with an asynchronous cancellation pending, each with its request's RfcEmisor or Nothing.</summary>
+    Private ReadOnly pending As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
 
     Public Sub New(port As Integer, usuario As String, password As String)
         Me.usuario = usuario
@@ -90,36 +106,68 @@ Public Class TimbradoService
 
     ''' <summary>Returns the members of the operation's "return" element.</summary>
     Private Function Dispatch(operation As XElement) As XElement()
-        If operation.Name.Namespace <> TimbradoNs Then Throw New InvalidOperationException("Unknown service " & operation.Name.NamespaceName)
-        If Param(operation, "usuario") <> usuario OrElse Param(operation, "password") <> password Then
-            Return Status(TimbradoXsd, 300, "Usuario o password incorrectos")
+        Dim members As XNamespace
+        If operation.Name.Namespace = TimbradoNs Then
+            members = TimbradoXsd
+        ElseIf operation.Name.Namespace = CancelacionNs Then
+            members = CancelacionXsd
+        Else
+            Throw New InvalidOperationException("Unknown service " & operation.Name.NamespaceName)
         End If
+        Try
+            If Param(operation, "usuario") <> usuario OrElse Param(operation, "password") <> password Then
+                Throw New Refusal(300, "Usuario o password incorrectos")
+            End If
+            Return If(members = TimbradoXsd, Timbrado(operation), Cancelacion(operation))
+        Catch refused As Refusal
+            Return Status(members, refused.Status, refused.Message)
+        End Try
+    End Function
+
+    Private Function Timbrado(operation As XElement) As XElement()
+        Dim rfc As String = Nothing
         Select Case operation.Name.LocalName
             Case "timbrar", "timbrarBase64"
                 Dim resultado = Timbrar(If(Param(operation, "cfdi"), Param(operation, "cfdiBase64")), Param(operation, "zip") = "true")
                 Return Status(TimbradoXsd, 200, "Solicitud procesada", resultado)
             Case "cancelar", "cancelarBase64"
-                If Not HasCsd(operation) Then Return Status(TimbradoXsd, 303, "Faltan el certificado, la llave o su contrasena")
+                RequireCsd(operation)
                 Return Cancelled(Cancel(Params(operation, "uuids"), Nothing))
             Case "cancelarViaCSDAlmacenado"
                 Return Cancelled(Cancel(Params(operation, "uuids"), Param(operation, "rfcEmisor")))
             Case "enviarSolicitudCancelacion"
-                Dim solicitud As XDocument
-                Try
-                    solicitud = Load(Convert.FromBase64String(Param(operation, "solicitudCancelacion")))
-                Catch ex As XmlException
-                    Return Status(TimbradoXsd, 301, "Solicitud mal formada: " & ex.Message)
-                End Try
-                Dim rfc = CStr(solicitud.Root.Attribute("RfcEmisor"))
-                If String.IsNullOrEmpty(rfc) Then Return Status(TimbradoXsd, 301, "La solicitud no tiene RfcEmisor")
-                Return Cancelled(Cancel(solicitud.Descendants().Where(Function(e) e.Name.LocalName = "UUID").Select(Function(e) e.Value), rfc))
+                Dim uuids = Solicitud(operation, rfc)
+                Return Cancelled(Cancel(uuids, rfc))
             Case "cancelarPorNotaCredito"
-                If Not HasCsd(operation) Then Return Status(TimbradoXsd, 303, "Faltan el certificado, la llave o su contrasena")
+                RequireCsd(operation)
+                Dim uuid = If(Param(operation, "uuid"), "")
                 Dim original As Stamped = Nothing
-                If Not stamps.TryGetValue(If(Param(operation, "uuid"), ""), original) Then
-                    Return Status(TimbradoXsd, 205, "UUID no timbrado aqui: " & Param(operation, "uuid"))
-                End If
-                Return Timbrar(Convert.ToBase64String(Save(CreditNote(original.Document, Param(operation, "uuid")))), False).Elements().ToArray()
+                If Not stamps.TryGetValue(uuid, original) Then Throw New Refusal(205, "UUID no timbrado aqui: " & uuid)
+                Return Timbrar(Convert.ToBase64String(Save(CreditNote(original.Document, uuid))), False).Elements().ToArray()
+        End Select
+        Throw New InvalidOperationException("Unknown operation " & operation.Name.LocalName)
+    End Function
+
+    Private Function Cancelacion(operation As XElement) As XElement()
+        Dim rfc As String = Nothing
+        Select Case operation.Name.LocalName
+            Case "cancelar", "cancelarSectorPrimario"
+                RequireCsd(operation)
+                Return Acknowledged(Cancel(Params(operation, "uuids"), Nothing))
+            Case "enviarSolicitudCancelacion"
+                Dim uuids = Solicitud(operation, rfc)
+                Return Acknowledged(Cancel(uuids, rfc))
+            Case "cancelarAsincrono"
+                RequireCsd(operation)
+                Return Queue(Params(operation, "uuids"), Nothing)
+            Case "enviarSolicitudCancelacionAsincrono"
+                Dim uuids = Solicitud(operation, rfc)
+                Return Queue(uuids, rfc)
+            Case "getStatusCancelacionAsincrona"
+                Dim uuid = If(Param(operation, "uuid"), "")
+                If Not pending.TryGetValue(uuid, rfc) Then Throw New Refusal(305, "No hay solicitud de cancelacion pendiente para " & uuid)
+                pending.Remove(uuid)
+                Return Acknowledged(Cancel({uuid}, rfc))
         End Select
         Throw New InvalidOperationException("Unknown operation " & operation.Name.LocalName)
     End Function
@@ -236,11 +284,44 @@ Public Class TimbradoService
                                      Member(TimbradoXsd, "uuid", o.Uuid))).ToArray())
     End Function
 
-    Private Shared Function HasCsd(operation As XElement) As Boolean
-        Return {"derCertCSD", "derKeyCSD", "contrasenaCSD"}.All(Function(name) Not String.IsNullOrEmpty(If(Param(operation, name), Param(operation, name & "Base64"))))
+    ''' <summary>Marks each uuid pending, to be cancelled by getStatusCancelacionAsincrona.</summary>
+    Private Function Queue(uuids As IEnumerable(Of String), rfcEmisor As String) As XElement()
+        Dim count = 0
+        For Each uuid In uuids
+            pending(uuid) = rfcEmisor
+            count += 1
+        Next
+        Return Status(CancelacionXsd, 211, count & " UUID en proceso de cancelacion")
     End Function
 
-    ''' <summary>mensaje and status, with the members that stand between them in the answer types.</summary>
+    ''' <summary>The members of a StatusCancelacionResponse whose acknowledgement lists these outcomes.</summary>
+    Private Shared Function Acknowledged(outcomes As List(Of Outcome)) As XElement()
+        Dim acuse As New XDocument(New XElement("Acuse", New XAttribute("Fecha", Date.Now.ToString("s")), outcomes.Select(
+            Function(o) New XElement("Folio", New XAttribute("UUID", o.Uuid), New XAttribute("Status", o.Status),
+                                     New XAttribute("StatusUUID", o.StatusUUID), New XAttribute("Mensaje", o.Mensaje)))))
+        Return Status(CancelacionXsd, 200, "Solicitud procesada", Member(CancelacionXsd, "acuseSat", Convert.ToBase64String(Save(acuse))))
+    End Function
+
+    ''' <summary>The UUIDs of a cancellation request XML, and its RfcEmisor.</summary>
+    Private Shared Function Solicitud(operation As XElement, ByRef rfcEmisor As String) As String()
+        Dim document As XDocument
+        Try
+            document = Load(Convert.FromBase64String(Param(operation, "solicitudCancelacion")))
+        Catch ex As XmlException
+            Throw New Refusal(301, "Solicitud mal formada: " & ex.Message)
+        End Try
+        rfcEmisor = CStr(document.Root.Attribute("RfcEmisor"))
+        If String.IsNullOrEmpty(rfcEmisor) Then Throw New Refusal(301, "La solicitud no tiene RfcEmisor")
+        Return document.Descendants().Where(Function(e) e.Name.LocalName = "UUID").Select(Function(e) e.Value).ToArray()
+    End Function
+
+    Private Shared Sub RequireCsd(operation As XElement)
+        If Not {"derCertCSD", "derKeyCSD", "contrasenaCSD"}.All(Function(name) Not String.IsNullOrEmpty(If(Param(operation, name), Param(operation, name & "Base64")))) Then
+            Throw New Refusal(303, "Faltan el certificado, la llave o su contrasena")
+        End If
+    End Sub
+
+    ''' <summary>mensaje and status, with other members of the answer between them.</summary>
     Private Shared Function Status(ns As XNamespace, code As Integer, mensaje As String, ParamArray between As Object()) As XElement()
         Return {Member(ns, "mensaje", mensaje)}.Concat(between.Select(Function(m) CType(m, XElement))).Concat({Member(ns, "status", code)}).ToArray()
     End Function
