@@ -20,15 +20,6 @@ Public Class CancelacionTests
         Return New SFCancelacion.Cancelacion() With {.Url = standIn.Url & "Cancelacion"}
     End Function
 
-    Private Function Stamp() As String
-        Dim timbrado As New TestSolucionFactible.Timbrado() With {.Url = standIn.Url & "Timbrado"}
-        Return timbrado.timbrar(StandIn.Usuario, StandIn.Password, StandIn.Invoice("AAA010101AAA"), False, False).resultados(0).uuid
-    End Function
-
-    Private Shared Function Solicitud(uuid As String) As Byte()
-        Return Encoding.UTF8.GetBytes("<Cancelacion RfcEmisor=""AAA010101AAA""><Folios><UUID>" & uuid & "</UUID></Folios></Cancelacion>")
-    End Function
-
     ''' <summary>The status the acknowledgement gives each uuid.</summary>
     Private Shared Function Acuse(acuseSat As Byte()) As Dictionary(Of String, Integer)
         Return XDocument.Parse(Encoding.UTF8.GetString(acuseSat)).Root.Elements("Folio").ToDictionary(Function(f) CStr(f.Attribute("UUID")), Function(f) CInt(f.Attribute("Status")))
@@ -36,7 +27,7 @@ Public Class CancelacionTests
 
     <Fact>
     Public Sub CancelarCancelsAUuidStampedThroughTimbrado()
-        Dim uuid = Stamp()
+        Dim uuid = standIn.Stamp("AAA010101AAA")
 
         Dim answer = Ws().cancelar(StandIn.Usuario, StandIn.Password, {uuid}, StandIn.Certificado, StandIn.Llave, StandIn.Contrasena)
 
@@ -46,7 +37,7 @@ Public Class CancelacionTests
 
     <Fact>
     Public Sub CancelarSectorPrimarioCancelsTheUuid()
-        Dim uuid = Stamp()
+        Dim uuid = standIn.Stamp("AAA010101AAA")
 
         Dim answer = Sf().cancelarSectorPrimario(StandIn.Usuario, StandIn.Password, {uuid}, StandIn.Certificado, StandIn.Llave, StandIn.Contrasena)
 
@@ -55,9 +46,9 @@ Public Class CancelacionTests
 
     <Fact>
     Public Sub EnviarSolicitudCancelacionCancelsTheRequestsUuids()
-        Dim uuid = Stamp()
+        Dim uuid = standIn.Stamp("AAA010101AAA")
 
-        Dim answer = Ws().enviarSolicitudCancelacion(StandIn.Usuario, StandIn.Password, Solicitud(uuid))
+        Dim answer = Ws().enviarSolicitudCancelacion(StandIn.Usuario, StandIn.Password, StandIn.Solicitud(uuid))
 
         Assert.Equal(201, Acuse(answer.acuseSat)(uuid))
     End Sub
@@ -65,7 +56,7 @@ Public Class CancelacionTests
     <Fact>
     Public Sub CancelarAsincronoIsCompletedByGetStatusCancelacionAsincrona()
         Dim client = Sf()
-        Dim uuid = Stamp()
+        Dim uuid = standIn.Stamp("AAA010101AAA")
         Dim completed As New ManualResetEventSlim()
         Dim args As SFCancelacion.cancelarAsincronoCompletedEventArgs = Nothing
         AddHandler client.cancelarAsincronoCompleted, Sub(sender, e)
@@ -85,9 +76,9 @@ Public Class CancelacionTests
     <Fact>
     Public Sub EnviarSolicitudCancelacionAsincronoIsCompletedByGetStatusCancelacionAsincrona()
         Dim client = Ws()
-        Dim uuid = Stamp()
+        Dim uuid = standIn.Stamp("AAA010101AAA")
 
-        Assert.Equal(211, client.enviarSolicitudCancelacionAsincrono(StandIn.Usuario, StandIn.Password, Solicitud(uuid)).status)
+        Assert.Equal(211, client.enviarSolicitudCancelacionAsincrono(StandIn.Usuario, StandIn.Password, StandIn.Solicitud(uuid)).status)
 
         Assert.Equal(201, Acuse(client.getStatusCancelacionAsincrona(StandIn.Usuario, StandIn.Password, uuid).acuseSat)(uuid))
     End Sub
@@ -95,7 +86,7 @@ Public Class CancelacionTests
     <Fact>
     Public Sub CancelacionRefusesWrongCredentialsMissingCsdMalformedRequestsAndUuidsWithNothingPending()
         Dim client = Ws()
-        Dim uuid = Stamp()
+        Dim uuid = standIn.Stamp("AAA010101AAA")
 
         Dim denied = client.cancelar(StandIn.Usuario, "otro", {uuid}, StandIn.Certificado, StandIn.Llave, StandIn.Contrasena)
         Assert.Equal(300, denied.status)

@@ -34,6 +34,17 @@ Public Class StandIn
             "<cfdi:Emisor Rfc=""" & rfcEmisor & """ RegimenFiscal=""601""/><cfdi:Receptor Rfc=""XAXX010101000"" UsoCFDI=""S01""/></cfdi:Comprobante>")
     End Function
 
+    ''' <summary>Stamps an invoice of rfcEmisor and returns its uuid.</summary>
+    Public Function Stamp(rfcEmisor As String) As String
+        Dim client As New AlmeVik.TestSolucionFactible.Timbrado() With {.Url = Url & "Timbrado"}
+        Return client.timbrar(Usuario, Password, Invoice(rfcEmisor), False, False).resultados(0).uuid
+    End Function
+
+    ''' <summary>A cancellation request of AAA010101AAA for one uuid.</summary>
+    Public Shared Function Solicitud(uuid As String) As Byte()
+        Return Encoding.UTF8.GetBytes("<Cancelacion RfcEmisor=""AAA010101AAA""><Folios><UUID>" & uuid & "</UUID></Folios></Cancelacion>")
+    End Function
+
     Public Shared Function Zip(xml As Byte()) As Byte()
         Using stream As New MemoryStream()
             Using archive As New ZipArchive(stream, ZipArchiveMode.Create), entry = archive.CreateEntry("factura.xml").Open()

@@ -27,10 +27,6 @@ Public Class TimbradoTests
         Return New TestSolucionFactible.Timbrado() With {.Url = standIn.Url & "Timbrado"}
     End Function
 
-    Private Function Stamp(rfcEmisor As String) As String
-        Return Root().timbrar(StandIn.Usuario, StandIn.Password, StandIn.Invoice(rfcEmisor), False, False).resultados(0).uuid
-    End Function
-
     Private Shared Function Parse(xml As Byte()) As XDocument
         Return XDocument.Parse(Encoding.UTF8.GetString(xml))
     End Function
@@ -68,7 +64,7 @@ Public Class TimbradoTests
 
     <Fact>
     Public Sub CancelarCancelsAStampedUuid()
-        Dim uuid = Stamp("AAA010101AAA")
+        Dim uuid = standIn.Stamp("AAA010101AAA")
 
         Dim answer = Test().cancelar(StandIn.Usuario, StandIn.Password, {uuid}, StandIn.Certificado, StandIn.Llave, StandIn.Contrasena)
 
@@ -81,7 +77,7 @@ Public Class TimbradoTests
 
     <Fact>
     Public Sub CancelarBase64CancelsAStampedUuid()
-        Dim uuid = Stamp("AAA010101AAA")
+        Dim uuid = standIn.Stamp("AAA010101AAA")
 
         Dim resultado = Root().cancelarBase64(StandIn.Usuario, StandIn.Password, {uuid}, Convert.ToBase64String(StandIn.Certificado),
                                               Convert.ToBase64String(StandIn.Llave), StandIn.Contrasena).resultados.Single()
@@ -91,8 +87,8 @@ Public Class TimbradoTests
 
     <Fact>
     Public Sub CancelarViaCSDAlmacenadoCancelsOnlyTheEmittersUuids()
-        Dim mine = Stamp("AAA010101AAA")
-        Dim others = Stamp("BBB010101BBB")
+        Dim mine = standIn.Stamp("AAA010101AAA")
+        Dim others = standIn.Stamp("BBB010101BBB")
 
         Dim resultados = Prod().cancelarViaCSDAlmacenado(StandIn.Usuario, StandIn.Password, "AAA010101AAA", {mine, others}).resultados
 
@@ -102,10 +98,8 @@ Public Class TimbradoTests
 
     <Fact>
     Public Sub EnviarSolicitudCancelacionCancelsTheRequestsUuids()
-        Dim uuid = Stamp("AAA010101AAA")
-        Dim solicitud = Encoding.UTF8.GetBytes("<Cancelacion RfcEmisor=""AAA010101AAA""><Folios><UUID>" & uuid & "</UUID></Folios></Cancelacion>")
-
-        Dim resultado = Test().enviarSolicitudCancelacion(StandIn.Usuario, StandIn.Password, solicitud).resultados.Single()
+        Dim uuid = standIn.Stamp("AAA010101AAA")
+        Dim resultado = Test().enviarSolicitudCancelacion(StandIn.Usuario, StandIn.Password, StandIn.Solicitud(uuid)).resultados.Single()
 
         Assert.Equal(uuid, resultado.uuid)
         Assert.Equal(201, resultado.status)
@@ -113,7 +107,7 @@ Public Class TimbradoTests
 
     <Fact>
     Public Sub CancelarPorNotaCreditoStampsARelatedCreditNote()
-        Dim uuid = Stamp("AAA010101AAA")
+        Dim uuid = standIn.Stamp("AAA010101AAA")
 
         Dim nota = Root().cancelarPorNotaCredito(StandIn.Usuario, StandIn.Password, uuid, StandIn.Certificado, StandIn.Llave, StandIn.Contrasena)
 
@@ -174,7 +168,7 @@ Public Class TimbradoTests
     <Fact>
     Public Sub CancellingRefusesMissingCsdUnknownAndAlreadyCancelledUuids()
         Dim client = Root()
-        Dim uuid = Stamp("AAA010101AAA")
+        Dim uuid = standIn.Stamp("AAA010101AAA")
 
         Dim noCsd = client.cancelar(StandIn.Usuario, StandIn.Password, {uuid}, Nothing, StandIn.Llave, StandIn.Contrasena)
         Assert.Equal(303, noCsd.status)
