@@ -100,8 +100,12 @@ Public Class TimbradoService
         Dim envelope As New XElement(Soap + "Envelope", New XAttribute(XNamespace.Xmlns + "soapenv", Soap), New XElement(Soap + "Body", reply))
         Dim body = Encoding.UTF8.GetBytes(envelope.ToString(SaveOptions.DisableFormatting))
         context.Response.ContentType = "text/xml; charset=utf-8"
-        context.Response.OutputStream.Write(body, 0, body.Length)
-        context.Response.Close()
+        Try
+            context.Response.OutputStream.Write(body, 0, body.Length)
+            context.Response.Close()
+        Catch ex As Exception When TypeOf ex Is IOException OrElse TypeOf ex Is HttpListenerException
+            ' The client gave up on this request; the service goes on with the next one.
+        End Try
     End Sub
 
     ''' <summary>Returns the members of the operation's "return" element.</summary>
