@@ -1,11 +1,4 @@
-Imports System.Xml
-Imports System.Security.Cryptography
 Imports System.Web.Services.Protocols
-Imports System.Net.Security
-Imports System.Security.Cryptography.X509Certificates
-Imports System.Runtime.InteropServices
-Imports System.Security.Permissions
-Imports System.Security.AccessControl
 Imports System.ComponentModel
 Imports System.Xml.Serialization
 
