@@ -1,9 +1,9 @@
 Namespace wsCancelacionSF
 
     ''' <summary>
-    ''' Each e here is one of the completion argument types above. Reading e.Result throws when
-    ''' e.Error is set or e.Cancelled is True, so check those first. The same names in
-    ''' AlmeVik.SFCancelacion are separate types.
+    ''' Each e here is one of the completion argument types in Reference.vb. Reading e.Result
+    ''' throws when e.Error is set or e.Cancelled is True, so check those first. The same names
+    ''' in AlmeVik.SFCancelacion are separate types.
     ''' </summary>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.8.4084.0")>  _
     Public Delegate Sub cancelarAsincronoCompletedEventHandler(ByVal sender As Object, ByVal e As cancelarAsincronoCompletedEventArgs)
